@@ -50,6 +50,43 @@ Public Class JobTests
         Assert.Equal({0, 0, 0}, {Form1.HScrollBar1.Value, Form1.HScrollBar2.Value, Form1.HScrollBar3.Value})
     End Sub
 
+    Private Function Form2AfterCapture() As Form2
+        Form1.Show()
+        Form1.Button1.PerformClick()
+        Dim form = 天傲多功能调色取色精灵.My.MyProject.Forms.Form2
+        Dim until = Now.AddSeconds(20)
+        Do While form.PictureBox1.Image Is Nothing AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub ScreenPickerLeftClickTakesThePixelOfTheCapture()
+        Dim known As New Form With {.BackColor = Color.FromArgb(200, 100, 50), .StartPosition = FormStartPosition.Manual, .Location = New Point(400, 300)}
+        known.Show()
+        Application.DoEvents()
+        Dim p = known.PointToScreen(New Point(20, 20))
+        Dim form = Form2AfterCapture()
+        Raise(form.PictureBox1, "OnMouseClick", Mouse(MouseButtons.Left, p.X, p.Y))
+        known.Dispose()
+        ' The form's 1% pink may tint the capture by a step or two.
+        Assert.InRange(Form1.HScrollBar1.Value, 199, 203)
+        Assert.InRange(Form1.HScrollBar2.Value, 100, 103)
+        Assert.InRange(Form1.HScrollBar3.Value, 50, 53)
+        Assert.True(form.IsDisposed And Form1.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ScreenPickerRightClickReturnsUnchanged()
+        Form1.HScrollBar1.Value = 77
+        Dim form = Form2AfterCapture()
+        Raise(form.PictureBox1, "OnMouseClick", Mouse(MouseButtons.Right, 5, 5))
+        Assert.Equal(77, Form1.HScrollBar1.Value)
+        Assert.True(form.IsDisposed And Form1.Visible)
+    End Sub
+
     <Fact>
     Public Sub MachineCodeIsTheVolumeSerialAndRegistrationCodeHashesIt()
         Dim stat = Process.Start(New ProcessStartInfo("stat", "-f -c %i /") With {.UseShellExecute = False, .RedirectStandardOutput = True})
