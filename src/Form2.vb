@@ -1,5 +1,6 @@
 Public Class Form2
     Private Const VK_SNAPSHOT As Byte = &H2C
+    Private Const KEYEVENTF_KEYUP As Integer = &H2
     Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As Integer)
     Dim i As Integer
     Dim MyColor As Color
@@ -19,10 +20,17 @@ Public Class Form2
             ' Clearing first keeps an older clipboard image from being read.
             My.Computer.Clipboard.Clear()
             keybd_event(VK_SNAPSHOT, 0, 0, 0)
+            keybd_event(VK_SNAPSHOT, 0, KEYEVENTF_KEYUP, 0)
         End If
 
         If i = 8 Then
             PictureBox1.Image = My.Computer.Clipboard.GetImage()
+            If PictureBox1.Image Is Nothing Then
+                ' No capture reached the clipboard: back to the main window unchanged.
+                Form1.Show()
+                MyBase.Dispose()
+                Return
+            End If
             Me.Opacity = 1.0
             tempbitmap = New Bitmap(PictureBox1.Image)
 

@@ -9,6 +9,8 @@ Partial Class Form3
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            ' The picked image keeps its file open until it is disposed.
+            If disposing AndAlso PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         Finally
             MyBase.Dispose(disposing)
         End Try

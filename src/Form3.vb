@@ -15,13 +15,19 @@ Public Class Form3
     Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         OpenFileDialog1.FileName = ""
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
-            PictureBox1.Image = Image.FromFile(OpenFileDialog1.FileName)
-            TempBitmap = New Bitmap(PictureBox1.Image)
-            TopMost = True
+            Try
+                PictureBox1.Image = Image.FromFile(OpenFileDialog1.FileName)
+                TempBitmap = New Bitmap(PictureBox1.Image)
+                TopMost = True
+            Catch ex As Exception
+                ' Not an image file: back to the main window, as on cancel.
+                Form1.Show()
+                BeginInvoke(New MethodInvoker(AddressOf Dispose))
+            End Try
         Else
             Form1.Show()
-            ' Cancelling the dialog closes this form and goes back to the main window.
-            MyBase.Dispose()
+            ' Cancelling the dialog goes back to the main window; this form is disposed once Show is done.
+            BeginInvoke(New MethodInvoker(AddressOf Dispose))
         End If
 
         Dim ms As New System.IO.MemoryStream(My.Resources._12)

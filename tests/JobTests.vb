@@ -50,6 +50,33 @@ Public Class JobTests
         Assert.Equal({0, 0, 0}, {Form1.HScrollBar1.Value, Form1.HScrollBar2.Value, Form1.HScrollBar3.Value})
     End Sub
 
+    ''' <summary>
+    ''' Answers Form3's open-file dialog once it shows: types the file name and presses Open.
+    ''' </summary>
+    Private Shared Sub AnswerOpenDialog(ByVal fileName As String)
+        Dim timer As New Timer With {.Interval = 300, .Enabled = True}
+        AddHandler timer.Tick, Sub()
+                                   timer.Dispose()
+                                   Dim open As Button = Nothing
+                                   For Each c As Control In Application.OpenForms(Application.OpenForms.Count - 1).Controls
+                                       If TypeOf c Is ComboBox AndAlso c.Focused Then c.Text = fileName
+                                       If TypeOf c Is Button AndAlso c.Text = "Open" Then open = c
+                                   Next
+                                   open.PerformClick()
+                               End Sub
+    End Sub
+
+    <Fact>
+    Public Sub ImagePickerWithAFileThatIsNoImageReturns()
+        Dim notImage = IO.Path.GetTempFileName()
+        AnswerOpenDialog(notImage)
+        Form1.Show()
+        Form1.Button2.PerformClick()
+        Application.DoEvents()
+        IO.File.Delete(notImage)
+        Assert.True(Form1.Visible)
+    End Sub
+
     Private Function Form2AfterCapture() As Form2
         Form1.Show()
         Form1.Button1.PerformClick()
@@ -84,6 +111,16 @@ Public Class JobTests
         Dim form = Form2AfterCapture()
         Raise(form.PictureBox1, "OnMouseClick", Mouse(MouseButtons.Right, 5, 5))
         Assert.Equal(77, Form1.HScrollBar1.Value)
+        Assert.True(form.IsDisposed And Form1.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ScreenPickerWithoutACaptureReturnsUnchanged()
+        Dim form As New Form2()
+        Form1.Hide()
+        天傲多功能调色取色精灵.My.MyProject.Computer.Clipboard.Clear()
+        GetType(Form2).GetField("i", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, 7)
+        GetType(Form2).GetMethod("Timer1_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {Nothing, EventArgs.Empty})
         Assert.True(form.IsDisposed And Form1.Visible)
     End Sub
 

@@ -21,7 +21,7 @@ Namespace My
             Dim png As New System.IO.MemoryStream
             xclip.StandardOutput.BaseStream.CopyTo(png)
             xclip.WaitForExit()
-            If xclip.ExitCode <> 0 Then Return Nothing
+            If xclip.ExitCode <> 0 OrElse png.Length = 0 Then Return Nothing
             Return Image.FromStream(png)
         End Function
     End Class
