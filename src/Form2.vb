@@ -2,7 +2,7 @@ Public Class Form2
     Private Const VK_SNAPSHOT As Byte = &H2C
     Private Const KEYEVENTF_KEYUP As Integer = &H2
     Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As Integer)
-    Dim i As Integer
+    Dim ticks As Integer
     Dim MyColor As Color
     Dim tempbitmap As Bitmap
 
@@ -15,15 +15,15 @@ Public Class Form2
     ''' rising, so each step runs once.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        i = i + 1
-        If i = 2 Then
+        ticks = ticks + 1
+        If ticks = 2 Then
             ' Clearing first keeps an older clipboard image from being read.
             My.Computer.Clipboard.Clear()
             keybd_event(VK_SNAPSHOT, 0, 0, 0)
             keybd_event(VK_SNAPSHOT, 0, KEYEVENTF_KEYUP, 0)
         End If
 
-        If i = 8 Then
+        If ticks = 8 Then
             PictureBox1.Image = My.Computer.Clipboard.GetImage()
             If PictureBox1.Image Is Nothing Then
                 ' No capture reached the clipboard: back to the main window unchanged.

@@ -119,7 +119,7 @@ Public Class JobTests
         Dim form As New Form2()
         Form1.Hide()
         天傲多功能调色取色精灵.My.MyProject.Computer.Clipboard.Clear()
-        GetType(Form2).GetField("i", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, 7)
+        GetType(Form2).GetField("ticks", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, 7)
         GetType(Form2).GetMethod("Timer1_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {Nothing, EventArgs.Empty})
         Assert.True(form.IsDisposed And Form1.Visible)
     End Sub
