@@ -44,7 +44,7 @@ Public Class Form2
         Me.Left = 0
         Me.Width = Screen.PrimaryScreen.Bounds.Width
         Me.Height = Screen.PrimaryScreen.Bounds.Height
-        Me.FormBorderStyle() = Windows.Forms.FormBorderStyle.None
+        Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
         Me.ShowInTaskbar = False
         Me.TopMost = True
         ' Near-transparent so the capture shows the desktop, not this form.
