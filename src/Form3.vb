@@ -1,5 +1,3 @@
-Imports System
-
 Public Class Form3
     '存放取色区
     Dim TempBitmap As Bitmap
