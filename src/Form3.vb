@@ -55,7 +55,7 @@ Public Class Form3
         Try
             ' Points outside the image throw here; the error is ignored and the last color stays.
             MyColor = TempBitmap.GetPixel(e.X, e.Y)
-            Me.Text = "按下左键选择颜色 R:" & MyColor.R.ToString & "  G:" & MyColor.G.ToString & "  B:" & MyColor.B.ToString
+            Me.Text = "按下左键选择颜色 R:" & MyColor.R & "  G:" & MyColor.G & "  B:" & MyColor.B
         Catch ex As Exception
 
         End Try
